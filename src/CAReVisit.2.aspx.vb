@@ -1,0 +1,4 @@
+Partial Class Casualty_CAReVisit
+    Inherits System.Web.UI.Page
+
+End Class
