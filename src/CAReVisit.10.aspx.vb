@@ -16,9 +16,9 @@ Imports System.Web.Script.Services
 Imports System.Web.Script.Serialization
 Imports Microsoft.VisualBasic.DateAndTime
 Imports System.Web.Configuration
-Imports Cylaza.Sysatro.CAS.SqlDataLayer
-Imports Cylaza.Sysatro.CAS.Core
-Imports Cylaza.Sysatro.CAS.Domain
+Imports Cylaza.Mediware.CAS.SqlDataLayer
+Imports Cylaza.Mediware.CAS.Core
+Imports Cylaza.Mediware.CAS.Domain
 
 Partial Class Casualty_CAReVisit
     Inherits System.Web.UI.Page

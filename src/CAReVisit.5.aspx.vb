@@ -2,8 +2,8 @@ Imports System.Web
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
 Imports System.Web.UI.HtmlControls
-Imports Cylaza.Sysatro.CAS.Domain
-Imports Cylaza.Sysatro.CAS.SqlDataLayer
+Imports Cylaza.Mediware.CAS.Domain
+Imports Cylaza.Mediware.CAS.SqlDataLayer
 
 Public Partial Class Casualty_CAReVisit
     Inherits System.Web.UI.Page
@@ -149,7 +149,7 @@ Public Partial Class Casualty_CAReVisit
             ' separator, but parsing with the invariant culture expects a literal "/". Where the
             ' two differ, the parse fails, RegDate is reset to DateTime.MinValue, and the leave,
             ' session and token lookups all run against that date.
-            BBol = Date.TryParseExact(DocDate.ToString("dd/MM/yyyy", Globalization.CultureInfo.InstalledUICulture), "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.AdjustToUniversal, RegDate)
+            BBol = Date.TryParseExact(DocDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InstalledUICulture), "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.AdjustToUniversal, RegDate)
 
             dtDocSession = New DataTable
             DocSessionValue = New DataTable

@@ -258,7 +258,7 @@ Partial Class Casualty_CAReVisit
             txtMLCAmount.Value = "0.00"
             txtMLCAmount.Disabled = True
             FillRepeater("")
-            txtRegDate.Value = DateTime.Today.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
+            txtRegDate.Value = DateTime.Today.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
             RunScript("ClrRefBy();", True)        'clear ref by
             If hfmenu.Value = "R" Then
                 GeneratePatientNo()

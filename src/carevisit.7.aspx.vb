@@ -708,7 +708,7 @@ Partial Class Casualty_CAReVisit
                 End If
                 If Val(txtexpdatePOP.Value) > 0 Then
                     _genfun.ConvertToDate(txtexpdatePOP.Value, expirydate, "dd/MM/yyyy")
-                    _CANewRegReceiptDto.Rpd_ChqDate = expirydate
+                    _CANewRegReceiptDto.Rpd_ExpiryDate = expirydate
                 End If
                 If Val(txtcashPOP.Value) > 0 Then
                     _CANewRegReceiptDto.Rpn_Cash = CDec((Val(txtcashsettle.Value.ToString.Replace(",", ""))) - Val(txtreturnamt.Value))
