@@ -205,7 +205,7 @@ Partial Class Casualty_CAReVisit
     End Sub
 
     Protected Sub RptRegistration_ItemDataBound(sender As Object, e As RepeaterItemEventArgs) Handles RptRegistration.ItemDataBound
-        If RptRegistration.Items.Count > 0 Then
+        If e.Item.ItemType = ListItemType.Footer AndAlso hidNewIns.Value = "update" Then
             Dim trFooter As HtmlTableRow = DirectCast(RptRegistration.Controls(RptRegistration.Controls.Count - 1).FindControl("trFooter"), HtmlTableRow)
             trFooter.Visible = False
         End If

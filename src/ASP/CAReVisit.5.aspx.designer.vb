@@ -243,7 +243,7 @@ Partial Public Class casualty_carevisit_aspx
         UpdatePanel2 = ctrl
         ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control7))
         ctrl.ID = "UpdatePanel2"
-        CType(ctrl, IAttributeAccessor).SetAttribute("style", "width:100%;padding:0px;box-sizing: border-box;margin-top:0px;height:98%")
+        If TypeOf CObj(ctrl) Is IAttributeAccessor Then CType(CObj(ctrl), IAttributeAccessor).SetAttribute("style", "width:100%;padding:0px;box-sizing: border-box;margin-top:0px;height:98%")
         __BuildControl__control104(ctrl.Triggers)
         Return ctrl
     End Function
