@@ -370,6 +370,7 @@ Partial Class Casualty_CAReVisit
                                 dr("ConsultingRoom") = DirectCast(.Items(ItemINdex).FindControl("hidConsultingRoom"), HtmlInputHidden).Value
                                 dr("ConRoomCode") = DirectCast(.Items(ItemINdex).FindControl("hidConRoomCode"), HtmlInputHidden).Value
                                 dr("TimeOrToken") = DirectCast(.Items(ItemINdex).FindControl("hidTimeOrToken"), HtmlInputHidden).Value
+                                dr("Token") = DirectCast(.Items(ItemINdex).FindControl("hidToken"), HtmlInputHidden).Value
 
                                 ' Fees are reformatted with decimalCount decimals as the rows are
                                 ' rebuilt. A non-numeric hidden value throws and ends up in the

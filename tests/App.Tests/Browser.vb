@@ -8,7 +8,7 @@ Imports System.Text.RegularExpressions
 ''' </summary>
 Public Class Browser
 
-    Public Const Site As String = "http://127.0.0.1:8080"
+    Public Const Site As String = "http://127.0.0.1:" & "8081"
     Public Const PageUrl As String = Site & "/Casualty/CAReVisit.aspx"
 
     Private ReadOnly _client As HttpClient
@@ -58,6 +58,7 @@ Public Class Browser
     ''' <summary>The value a field of the page holds, or Nothing.</summary>
     Public Function Value(ByVal id As String) As String
         Dim f As Dictionary(Of String, String) = Fields()
+        If f.ContainsKey(id) Then Return f(id)
         Dim name As String = FieldName(id)
         Return If(name IsNot Nothing AndAlso f.ContainsKey(name), f(name), Nothing)
     End Function
