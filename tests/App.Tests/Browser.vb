@@ -8,7 +8,7 @@ Imports System.Text.RegularExpressions
 ''' </summary>
 Public Class Browser
 
-    Public Const Site As String = "http://127.0.0.1:" & "8081"
+    Public Const Site As String = "http://127.0.0.1:8080"
     Public Const PageUrl As String = Site & "/Casualty/CAReVisit.aspx"
 
     Private ReadOnly _client As HttpClient
@@ -21,7 +21,6 @@ Public Class Browser
     End Sub
 
     Public Function Open(ByVal url As String) As String
-        Me.Url = url
         Html = Send(New HttpRequestMessage(HttpMethod.Get, url))
         Return Html
     End Function
@@ -29,6 +28,7 @@ Public Class Browser
     Private Function Send(ByVal request As HttpRequestMessage) As String
         Dim response As HttpResponseMessage = _client.SendAsync(request).Result
         Dim body As String = response.Content.ReadAsStringAsync().Result
+        If request.Method = HttpMethod.Get Then Url = response.RequestMessage.RequestUri.ToString()
         If response.StatusCode <> HttpStatusCode.OK Then Throw New Exception(CInt(response.StatusCode) & ": " & body)
         Return body
     End Function

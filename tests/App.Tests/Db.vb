@@ -3,11 +3,15 @@ Imports Cylaza.Mediware.CAS.SqlDataLayer
 ''' <summary>Reads and resets the database that the site runs on, for the tests.</summary>
 Public Module Db
 
-    ''' <summary>Drops every visit and receipt and puts the settings back as the stand-in rows have them.</summary>
+    ''' <summary>Empties the database and loads the stand-in rows again.</summary>
     Public Sub Reset()
+        Dim folder As New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While Not IO.File.Exists(IO.Path.Combine(folder.FullName, "stubs", "seed.sql"))
+            folder = folder.Parent
+        End While
         Using con = DataHelper.OpenConnection()
-            DataHelper.ExecuteNonQuery(con, Nothing, "DELETE FROM receipt_detail; DELETE FROM receipt_master; DELETE FROM visit_doctor; DELETE FROM visit_master; " &
-                "UPDATE op_settings SET opn_backdays = 3, opc_backdayseditmode = 'D'")
+            DataHelper.ExecuteNonQuery(con, Nothing, "TRUNCATE hospital, fee_head, patient_type, salutation, visit_type, bank, bank_paytype, triage, department, con_session, " &
+                "consulting_room, financial_year RESTART IDENTITY CASCADE; " & IO.File.ReadAllText(IO.Path.Combine(folder.FullName, "stubs", "seed.sql")))
         End Using
     End Sub
 
