@@ -10,7 +10,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         End Function
 
         Public Function GetPatientRegistrationDetails() As DataTable
-            Return DataHelper.GetDataTable("SELECT * FROM op_settings")
+            Return New CANewRegistrationBLL().GetPatientRegistrationDetails()
         End Function
 
         ''' <summary>How many patients have this number: "0" for an unknown one.</summary>
@@ -65,7 +65,7 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ''' <summary>T when visits get a time, otherwise they get a token.</summary>
         Public Function CheckTokenorTime(ByVal mhCode As String) As String
-            Return Convert.ToString(DataHelper.ExecuteScalar("SELECT opc_tokenortime FROM op_settings"))
+            Return New CANewRegistrationBLL().CheckTokenorTime()
         End Function
 
         ''' <summary>The receipt and visit serial numbers of the patient's visit with this visit number.</summary>
