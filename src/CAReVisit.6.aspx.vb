@@ -199,7 +199,7 @@ Partial Class Casualty_CAReVisit
                     End If
                 End If
 
-            Else
+            ElseIf Not IsRegistration Then
                 txtRegRenewalAmt.Value = FormatNumber(0, Convert.ToInt32(decimalCount))
             End If
 
