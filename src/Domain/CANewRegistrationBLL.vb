@@ -124,10 +124,13 @@ Namespace Cylaza.Mediware.CAS.Domain
 
 #Region "Visits"
 
+        ''' <summary>Counts the patient's visits to the doctor's session on a day: @p0 patient, @p1 doctor, @p2 session, @p3 day, @p4 hospital.</summary>
+        Private Const VisitCountSql As String = "SELECT count(*) FROM visit_doctor d JOIN visit_master v ON v.vsc_slno = d.vsc_slno WHERE v.pt_no = @p0 AND d.do_code = @p1 " &
+                "AND d.cs_code = @p2 AND v.vsd_date::date = @p3::date AND v.mh_code = @p4 AND v.vsc_cancel = 'N'"
+
         ''' <summary>The patient's visits to the doctor's session on that day.</summary>
         Public Function CheckVisit(ByVal ptNo As String, ByVal doCode As String, ByVal sessionCode As String, ByVal day As Date, ByVal mhCode As String) As Integer
-            Return CInt(DataHelper.ExecuteScalar("SELECT count(*) FROM visit_doctor d JOIN visit_master v ON v.vsc_slno = d.vsc_slno WHERE v.pt_no = @p0 AND d.do_code = @p1 " &
-                "AND d.cs_code = @p2 AND v.vsd_date::date = @p3::date AND v.mh_code = @p4 AND v.vsc_cancel = 'N'", ptNo, doCode, sessionCode, day, mhCode))
+            Return CInt(DataHelper.ExecuteScalar(VisitCountSql, ptNo, doCode, sessionCode, day, mhCode))
         End Function
 
         ''' <summary>"Y" when the patient has visited the doctor before, otherwise "N".</summary>
@@ -227,8 +230,7 @@ Namespace Cylaza.Mediware.CAS.Domain
             DataHelper.ExecuteNonQuery(con, tran, "LOCK TABLE visit_master, receipt_master IN SHARE ROW EXCLUSIVE MODE")
             If receipt.Rpc_SlNo = "" Then
                 For Each line As CANewRegReceiptDto In doctorLines
-                    If CInt(DataHelper.ExecuteScalar(con, tran, "SELECT count(*) FROM visit_doctor d JOIN visit_master v ON v.vsc_slno = d.vsc_slno WHERE v.pt_no = @p0 AND d.do_code = @p1 " &
-                        "AND d.cs_code = @p2 AND v.vsd_date::date = @p3::date AND v.mh_code = @p4 AND v.vsc_cancel = 'N'", patient.PtNo, line.Do_Code, line.sessioncode, visitTime, visit.HospitalCode)) > 0 Then
+                    If CInt(DataHelper.ExecuteScalar(con, tran, VisitCountSql, patient.PtNo, line.Do_Code, line.sessioncode, visitTime, visit.HospitalCode)) > 0 Then
                         chkin = "Y"
                         Return False
                     End If
