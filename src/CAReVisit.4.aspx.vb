@@ -239,10 +239,9 @@ Partial Class Casualty_CAReVisit
                         drF("DisPerc") = DirectCast(.FindControl("hidFootDisPerc"), HtmlInputHidden).Value
                         drF("DisAmount") = DirectCast(.FindControl("hidFootDisAmt"), HtmlInputHidden).Value
                         drF("pd_code") = DirectCast(.FindControl("hidfootpd_code"), HtmlInputHidden).Value
-                        ' A row taken from dt for editing already belongs to the table. EditRow
-                        ' put its DoCode into hdfFootDoctor, and that DoCode finds the row here,
-                        ' so only a new row is added.
-                        If dt.Select("DoCode='" & DirectCast(.FindControl("hdfFootDoctor"), HtmlInputHidden).Value & "'").Count = 0 Then
+                        ' A row taken from dt for editing already belongs to the table, even
+                        ' when its doctor was changed, so only a new (detached) row is added.
+                        If drF.RowState = DataRowState.Detached Then
 
                             dt.Rows.Add(drF)
                         End If

@@ -28,6 +28,17 @@ Public Class GridTests
     End Sub
 
     <Fact>
+    Public Sub AnEditedRowTakesAnotherDoctor()
+        Dim clerk As New Clerk()
+        clerk.Search("1")
+        clerk.AddDoctor("D002", "S1")
+        clerk.Post("ctl01$ImageButton1")
+        clerk.AddDoctor("D001", "S1")
+        Assert.Equal({New String() {"D001", "1", "300.00"}}, clerk.GridRows())
+        Assert.Equal("300.00", clerk.Total())
+    End Sub
+
+    <Fact>
     Public Sub DoctorsThatCannotBeSeenAreRefused()
         Dim clerk As New Clerk()
         clerk.Search("1")
