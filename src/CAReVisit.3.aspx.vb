@@ -67,6 +67,11 @@ Partial Class Casualty_CAReVisit
         hfuserCode.Value = Session("UserCode").ToString()
         hfBLCode.Value = CStr(Session("CABLCode"))
         hfoucode.Value = CStr(Session("CACounterCode"))
+        ' The page class leaves the District/Emirates row out with HIDEEMIRATES=Y. Mono raises a
+        ' change event on postback for inputs that were never rendered, which event validation
+        ' refuses, so they are hidden on the server as well.
+        txtDistEmirates.Visible = Request("HIDEEMIRATES") <> "Y"
+        hidDistEmirates.Visible = txtDistEmirates.Visible
 
         hospitalDto = New Cylaza.Mediware.CAS.Core.HospitalDto
         hospitalBll = New Cylaza.Mediware.CAS.Domain.HospitalBLL

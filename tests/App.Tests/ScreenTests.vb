@@ -66,4 +66,16 @@ Public Class ScreenTests
         Assert.Equal("Suresh", clerk.Value("txtFirstName"))
     End Sub
 
+    <Fact>
+    Public Sub ScreenWithoutTheEmiratesRowStillPostsBack()
+        Dim clerk As New Clerk()
+        clerk.Open(Browser.PageUrl & "?HIDEEMIRATES=Y")
+        Assert.DoesNotContain("txtDistEmirates", clerk.Html)
+        clerk.Search("1")
+        clerk.AddDoctor("D001", "S1")
+        clerk.Save("R")
+        Assert.Empty(clerk.Messages())
+        Assert.Equal("0000000001", Db.Scalar("SELECT pt_no FROM visit_master"))
+    End Sub
+
 End Class
