@@ -195,11 +195,11 @@ Partial Class Casualty_CAReVisit
                         End If
                     End If
                 Else
-                    ' When the visit date is empty, the receipt date is shown instead.
+                    ' When the visit date is empty, the receipt date is shown and checked instead.
                     txtRegDate.Value = genfun.GetDateString(tbRbilldetail.Rows(0)("RPD_DATE"), "dd/MM/yyyy")
                     If strbackdayseditmode = "D" Then
                         If intBackDays > 0 Then
-                            If (DateTime.Now.AddDays(-intBackDays) >= tbRbilldetail.Rows(0)("Vsd_Date")) Then
+                            If (DateTime.Now.AddDays(-intBackDays) >= tbRbilldetail.Rows(0)("RPD_DATE")) Then
                                 If intBackDays = 1 Then
                                     genfun.RunScript(Me, "ShowError('Warning','Cannot edit/delete visit saved before " & intBackDays & " day');", True)
                                 Else
@@ -210,7 +210,7 @@ Partial Class Casualty_CAReVisit
                         End If
                     Else
                         If intBackDays > 0 Then
-                            If (DateTime.Now.AddHours(-intBackDays) >= tbRbilldetail.Rows(0)("Vsd_Date")) Then
+                            If (DateTime.Now.AddHours(-intBackDays) >= tbRbilldetail.Rows(0)("RPD_DATE")) Then
                                 If intBackDays = 1 Then
                                     genfun.RunScript(Me, "ShowError('Warning','Cannot edit/delete visit saved before " & intBackDays & " hour');", True)
                                 Else

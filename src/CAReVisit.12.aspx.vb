@@ -201,6 +201,7 @@ Partial Class Casualty_CAReVisit
 
         Catch exp As Exception
             _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & exp.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, exp, "", "")
+            Throw
         End Try
     End Sub
 

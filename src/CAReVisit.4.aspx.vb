@@ -370,13 +370,15 @@ Partial Class Casualty_CAReVisit
                                 dr("ConRoomCode") = DirectCast(.Items(ItemINdex).FindControl("hidConRoomCode"), HtmlInputHidden).Value
                                 dr("TimeOrToken") = DirectCast(.Items(ItemINdex).FindControl("hidTimeOrToken"), HtmlInputHidden).Value
                                 dr("Token") = DirectCast(.Items(ItemINdex).FindControl("hidToken"), HtmlInputHidden).Value
+                                dr("DisPerc") = DirectCast(.Items(ItemINdex).FindControl("hidDisPerc"), HtmlInputHidden).Value
+                                dr("DisAmount") = DirectCast(.Items(ItemINdex).FindControl("hidDisAmt"), HtmlInputHidden).Value
 
                                 ' Fees are reformatted with decimalCount decimals as the rows are
-                                ' rebuilt. A non-numeric hidden value throws and ends up in the
-                                ' catch below.
+                                ' rebuilt. A blank advance or special fee becomes 0; any other
+                                ' non-numeric hidden value throws and ends up in the catch below.
                                 dr("ConsultFee") = FormatNumber(DirectCast(.Items(ItemINdex).FindControl("hidConsultFee"), HtmlInputHidden).Value, Convert.ToInt32(decimalCount))
-                                dr("AdvFee") = FormatNumber(DirectCast(.Items(ItemINdex).FindControl("hidAdvFee"), HtmlInputHidden).Value, Convert.ToInt32(decimalCount))
-                                dr("SpecialFee") = FormatNumber(DirectCast(.Items(ItemINdex).FindControl("hidSpecialFee"), HtmlInputHidden).Value, Convert.ToInt32(decimalCount))
+                                dr("AdvFee") = FormatNumber(IIf(DirectCast(.Items(ItemINdex).FindControl("hidAdvFee"), HtmlInputHidden).Value = "", "0", DirectCast(.Items(ItemINdex).FindControl("hidAdvFee"), HtmlInputHidden).Value), Convert.ToInt32(decimalCount))
+                                dr("SpecialFee") = FormatNumber(IIf(DirectCast(.Items(ItemINdex).FindControl("hidSpecialFee"), HtmlInputHidden).Value = "", "0", DirectCast(.Items(ItemINdex).FindControl("hidSpecialFee"), HtmlInputHidden).Value), Convert.ToInt32(decimalCount))
                                 dr("Amount") = FormatNumber(DirectCast(.Items(ItemINdex).FindControl("hidAmount"), HtmlInputHidden).Value, Convert.ToInt32(decimalCount))
                                 dr("pd_code") = DirectCast(.Items(ItemINdex).FindControl("hidpd_code"), HtmlInputHidden).Value
 

@@ -64,7 +64,7 @@ Public Partial Class Casualty_CAReVisit
                 Else
 
 
-                    renamt = CDbl(amt) + Convert.ToDouble(Convert.ToDecimal(txtRegRenewalAmt.Value)) + Convert.ToDouble(Convert.ToDecimal(IIf(txtMLCAmount.Value = "", "0", txtMLCAmount.Value)))
+                    renamt = CDbl(amt) + Convert.ToDouble(Convert.ToDecimal(IIf(txtRegRenewalAmt.Value = "", "0", txtRegRenewalAmt.Value))) + Convert.ToDouble(Convert.ToDecimal(IIf(txtMLCAmount.Value = "", "0", txtMLCAmount.Value)))
                 End If
                 lblTotPayable.InnerText = FormatNumber(renamt, Convert.ToInt32(decimalCount))
                 ' hdnTotConAmt holds only the consultation rows' total, without the renewal or MLC

@@ -83,19 +83,20 @@ Partial Class Casualty_CAReVisit
             dtConsultationFee = rgnBLL.GetDoctorFeeForRenewal(hfDoCode.Value)
             dtOPFees = rgnBLL.GetOPFeeDetails(hfmhcode.Value) 'To fetch OP Fee details
 
-            ' Rows(0) is read without a row count check. An empty table throws, and the Catch
-            ' below only logs it. Blank columns are skipped because converting an empty string to
-            ' Decimal would throw.
-            If (dtOPFees.Rows(0)("opn_regfee").ToString) <> "" Then
-                regFee = dtOPFees.Rows(0)("opn_regfee").ToString
-            End If
+            ' A hospital with no OP fee row keeps the fees at 0. Blank columns are skipped because
+            ' converting an empty string to Decimal would throw.
+            If dtOPFees.Rows.Count > 0 Then
+                If (dtOPFees.Rows(0)("opn_regfee").ToString) <> "" Then
+                    regFee = dtOPFees.Rows(0)("opn_regfee").ToString
+                End If
 
-            If (dtOPFees.Rows(0)("opn_splfee").ToString) <> "" Then
-                splFee = dtOPFees.Rows(0)("opn_splfee").ToString
-            End If
+                If (dtOPFees.Rows(0)("opn_splfee").ToString) <> "" Then
+                    splFee = dtOPFees.Rows(0)("opn_splfee").ToString
+                End If
 
-            If (dtOPFees.Rows(0)("opn_advfee").ToString) <> "" Then
-                advFee = dtOPFees.Rows(0)("opn_advfee").ToString
+                If (dtOPFees.Rows(0)("opn_advfee").ToString) <> "" Then
+                    advFee = dtOPFees.Rows(0)("opn_advfee").ToString
+                End If
             End If
 
             If dtConsultationFee.Rows.Count > 0 Then
@@ -173,8 +174,8 @@ Partial Class Casualty_CAReVisit
                 'added on 06Sep2013 to implement Rgn/Rnw Amount for all Doctors.
 
 
-                dtDoctorFees = New CANewRegistrationBLL().GetDoctorFeeForRenewal(CType(RptRegistration.Items(0).FindControl("hidDoCode"), HtmlInputHidden).Value)
-                docode = CType(RptRegistration.Items(0).FindControl("hidDoCode"), HtmlInputHidden).Value
+                dtDoctorFees = New CANewRegistrationBLL().GetDoctorFeeForRenewal(CType(RptRegistration.Items(i).FindControl("hidDoCode"), HtmlInputHidden).Value)
+                docode = CType(RptRegistration.Items(i).FindControl("hidDoCode"), HtmlInputHidden).Value
 
                 'Fetching OPFee Details
                 dtOpFees = New CANewRegistrationBLL().GetOPFeeDetails(Session("HoCode"))

@@ -317,8 +317,9 @@ Partial Class Casualty_CAReVisit
                 Dim DAdvArray() As String
                 ' ConsultFee is read as a comma-separated pair: the consultation amount, then the
                 ' discount percent. It must contain a comma, and empty parts become "0". For
-                ' example, "500,10" gives a fee of 500 and a discount of 10%.
-                DAdvArray = visitSCDt.Rows(0).Item("ConsultFee").Split(",")
+                ' example, "500,10" gives a fee of 500 and a discount of 10%. Without a fee row,
+                ' both are 0.
+                DAdvArray = New String() {"0", "0"}
                 If DAdvArray(0) = "" Then
                     DAdvArray(0) = "0"
                 End If

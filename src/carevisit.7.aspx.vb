@@ -322,7 +322,7 @@ Partial Class Casualty_CAReVisit
                         collection.Add(receptGridDto)
                         serialNo += 1
 
-                        If CDec(CType(.Items(i).FindControl("hidAdvFee"), HtmlInputHidden).Value) > 0 Then
+                        If CDec(IIf(CType(.Items(i).FindControl("hidAdvFee"), HtmlInputHidden).Value = "", "0", CType(.Items(i).FindControl("hidAdvFee"), HtmlInputHidden).Value)) > 0 Then
                             Dim receptGridDto2 As New CANewRegReceiptDto
                             receptGridDto2.slno = serialNo + 1
                             _genfun.ConvertToDate(txtRegDate.Value, billDate, "dd/MM/yyyy")
@@ -402,7 +402,7 @@ Partial Class Casualty_CAReVisit
                             serialNo += 1
                         End If
                         'to Save Special Fee receipt details
-                        If CDec(CType(.Items(i).FindControl("hidSpecialFee"), HtmlInputHidden).Value) > 0 Then
+                        If CDec(IIf(CType(.Items(i).FindControl("hidSpecialFee"), HtmlInputHidden).Value = "", "0", CType(.Items(i).FindControl("hidSpecialFee"), HtmlInputHidden).Value)) > 0 Then
                             Dim receptGridDto3 As New CANewRegReceiptDto
                             receptGridDto3.slno = serialNo + 1
                             _genfun.ConvertToDate(txtRegDate.Value, billDate, "dd/MM/yyyy")
@@ -802,6 +802,9 @@ Partial Class Casualty_CAReVisit
                         GeneratePatientNo()
                         _genfun.RunScript(Me, "ShowSuccess().delay(8000);", False)
                         _genfun.RunScript(Me, "SetDateFormat();", False)
+                    Else
+                        Me.RunScript("ShowError('Error','Cannot Save.');", False)
+                        Return False
                     End If
                 Else
                     Return False
@@ -851,6 +854,9 @@ Partial Class Casualty_CAReVisit
                 ElseIf chkin = "Y" Then
                     Me.RunScript("ShowError('Warning','Duplicate visit Entry.Cannot Save.');", False)
                     _genfun.RunScript(Me, "SetDateFormat();", False)
+                Else
+                    Me.RunScript("ShowError('Error','Cannot Save.');", False)
+                    Return False
                 End If
 
             End If
@@ -868,7 +874,7 @@ Partial Class Casualty_CAReVisit
 
         Catch ex As Exception
 
-            Me.RunScript("ShowError('Error','" & ex.Message & "');", False)
+            Me.RunScript("ShowError('Error','" & System.Web.HttpUtility.JavaScriptStringEncode(ex.Message) & "');", False)
             txtPatientID.Value = ""
             ClearPatientDetails()
             Return False

@@ -15,9 +15,9 @@ Public Class EditTests
         _vscSlNo = Db.Scalar("SELECT vsc_slno FROM visit_master")
     End Sub
 
-    Private Function OpenSaved() As Clerk
+    Private Function OpenSaved(Optional ByVal vscSlNo As String = Nothing) As Clerk
         Dim clerk As New Clerk()
-        clerk.Open(Browser.Site & "/stubs/SignIn.ashx?from=VisitEntrySearch&rpcslno=" & _rpcSlNo & "&ptno=0000000002&vscslno=" & _vscSlNo & "&visitno=1")
+        clerk.Open(Browser.Site & "/stubs/SignIn.ashx?from=VisitEntrySearch&rpcslno=" & _rpcSlNo & "&ptno=0000000002&vscslno=" & If(vscSlNo, _vscSlNo) & "&visitno=1")
         Return clerk
     End Function
 
@@ -50,6 +50,15 @@ Public Class EditTests
         Dim clerk As Clerk = OpenSaved()
         Assert.Equal(If(message = "", New String() {}, {message}), clerk.Messages())
         Assert.Equal(message <> "", System.Text.RegularExpressions.Regex.IsMatch(clerk.Html, "<input[^>]*id=""btnRegistration""[^>]*disabled"))
+    End Sub
+
+    <Fact>
+    Public Sub AReceiptWithoutAVisitIsLockedByItsOwnDate()
+        Db.Execute("UPDATE op_settings SET opn_backdays = 3, opc_backdayseditmode = 'D'")
+        Db.Execute("UPDATE receipt_master SET vsc_slno = NULL, rpd_date = now() - interval '4 days'")
+        Dim clerk As Clerk = OpenSaved("")
+        Assert.Equal({"Cannot edit/delete visit saved before 3 days"}, clerk.Messages())
+        Assert.Equal("350.00", clerk.Total())
     End Sub
 
     <Fact>

@@ -25,6 +25,41 @@ Public Class GridTests
         clerk.Post("ctl01$imgDelete")
         Assert.Equal({New String() {"D002", "1", "450.00"}}, clerk.GridRows())
         Assert.Equal("450.00", clerk.Total())
+        Assert.Equal("0.00 0.00", clerk.Value("RptRegistration$ctl01$hidDisPerc") & " " & clerk.Value("RptRegistration$ctl01$hidDisAmt"))
+    End Sub
+
+    <Fact>
+    Public Sub BlankAdvanceAndSpecialFeesCountAsNone()
+        Dim clerk As New Clerk()
+        clerk.Search("1")
+        clerk.ChooseDoctor("D001")
+        clerk.ChooseSession("S1")
+        clerk.Post("imgAdd", New Dictionary(Of String, String) From {{clerk.Footer() & "txtAdvFee", ""}, {clerk.Footer() & "txtSpecialFee", ""}})
+        clerk.AddDoctor("D002", "S1")
+        clerk.Post("ctl02$imgDelete")
+        Assert.Equal({New String() {"D001", "1", "300.00"}}, clerk.GridRows())
+        clerk.Save("R")
+        Assert.Empty(clerk.Messages())
+        Assert.Equal("300.00", Db.Scalar("SELECT rpn_credit FROM receipt_master"))
+    End Sub
+
+    <Fact>
+    Public Sub DoctorIsPricedWithoutTheHospitalsOpFees()
+        Db.Execute("DELETE FROM op_fee")
+        Dim clerk As New Clerk()
+        clerk.Search("1")
+        clerk.ChooseDoctor("D001")
+        Assert.Equal("300.00", clerk.Value(clerk.Footer() & "txtConsultFee"))
+    End Sub
+
+    <Fact>
+    Public Sub RenewalIsPricedForEachDoctorOfTheGrid()
+        Dim clerk As New Clerk()
+        clerk.Search("2")
+        clerk.AddDoctor("D001", "S1")
+        clerk.AddDoctor("D002", "S1")
+        clerk.ChooseDoctor("D003")
+        Assert.Equal("75.00", clerk.Value("txtRegRenewalAmt"))
     End Sub
 
     <Fact>

@@ -55,6 +55,14 @@ Public Class SaveTests
         other.Save("R")
         Assert.Equal({"Incomplete entry."}, other.Messages())
         Assert.Equal("1", Db.Scalar("SELECT count(*) FROM visit_master"))
+
+        ' A mistyped advance fee is refused with the error, quoted for the page's script.
+        other.ChooseDoctor("D002")
+        other.ChooseSession("S1")
+        other.Post("imgAdd", New Dictionary(Of String, String) From {{other.Footer() & "txtAdvFee", "1OO"}})
+        other.Save("R")
+        Assert.Contains("ShowError('Error','Conversion from string \""1OO\"" to type \u0027Decimal\u0027 is not valid.');", other.Html)
+        Assert.Equal("1", Db.Scalar("SELECT count(*) FROM visit_master"))
     End Sub
 
     <Fact>
