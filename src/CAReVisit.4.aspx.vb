@@ -441,9 +441,10 @@ Partial Class Casualty_CAReVisit
         Catch ex As Exception
 
             Dim gfn As New GenFunction
-            ' The exception is only written to the log, with the method name and the requested
-            ' URL. No message is shown to the user.
+            ' The exception is written to the log, with the method name and the requested URL,
+            ' and shown to the user.
             gfn.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl & "", ex, "", "")
+            gfn.RunScript(Me, "ShowError('Error','" & HttpUtility.JavaScriptStringEncode(ex.Message) & "');", False)
         End Try
 
 

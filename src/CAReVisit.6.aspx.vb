@@ -105,19 +105,18 @@ Partial Class Casualty_CAReVisit
                 'Added on 03052016 to fetch full consulting fee, Doubt#40
                 If Not IsDBNull(dtConsultationFee.Rows(0)("DON_CRCONSULT")) Then
                     ' The full consulting fee applies only when ChkCrsCns is ticked and the fee is
-                    ' not zero. Otherwise Don_ConFirst is used. If Don_ConFirst is DBNull,
-                    ' ConsultationFeeAmt keeps the DON_CRCONSULT value, or 0, and that value still
-                    ' feeds txtAmount below.
+                    ' not zero. Otherwise Don_ConFirst is used, and 0 when it is DBNull.
                     ConsultationFeeAmt = dtConsultationFee.Rows(0)("DON_CRCONSULT")
                 End If
 
                 If ChkCrsCns.Checked And ConsultationFeeAmt <> 0 Then
                     CType(item.FindControl("txtConsultFee"), HtmlInputText).Value = FormatNumber(ConsultationFeeAmt, Convert.ToInt32(decimalCount))
                 Else
+                    ConsultationFeeAmt = 0
                     If Not IsDBNull(dtConsultationFee.Rows(0)("Don_ConFirst")) Then
                         ConsultationFeeAmt = dtConsultationFee.Rows(0)("Don_ConFirst")
-                        CType(item.FindControl("txtConsultFee"), HtmlInputText).Value = FormatNumber(ConsultationFeeAmt, Convert.ToInt32(decimalCount))
                     End If
+                    CType(item.FindControl("txtConsultFee"), HtmlInputText).Value = FormatNumber(ConsultationFeeAmt, Convert.ToInt32(decimalCount))
                 End If
 
                 ' The discount percent and advance are reset to zero here. So txtAmount is
@@ -147,8 +146,9 @@ Partial Class Casualty_CAReVisit
             ' the disabled controls are applied again on the returned page.
             _genfun.RunScript(Me, "SetDateFormat();CntrlDisable();", True)
         Catch ex As Exception
-            ' Errors are logged and not rethrown, and no message is shown to the user.
+            ' Errors are logged and not rethrown, and shown to the user.
             _genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genfun.RunScript(Me, "ShowError('Error','" & HttpUtility.JavaScriptStringEncode(ex.Message) & "');", True)
         End Try
     End Sub
 

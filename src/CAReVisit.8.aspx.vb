@@ -25,7 +25,7 @@ Partial Class Casualty_CAReVisit
         '-----------Duplicate Entry----------
         Dim strMessage As String
         For i As Int32 = 0 To RptRegistration.Items.Count - 1
-            visitvalue = visitvalue + objVisit.CheckVisit((txtPatientID.Value), CType(RptRegistration.Items(i).FindControl("hidDoCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value, CType(RptRegistration.Items(0).FindControl("hidSessionCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value, billDate, Session("HoCode"))
+            visitvalue = visitvalue + objVisit.CheckVisit((txtPatientID.Value), CType(RptRegistration.Items(i).FindControl("hidDoCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value, CType(RptRegistration.Items(i).FindControl("hidSessionCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value, billDate, Session("HoCode"))
             strMessage = ""
             strMessage = objVisit.Checkvisitstatus(CType(RptRegistration.Items(i).FindControl("hidDoCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value, txtPatientID.Value, Session("HoCode"))
             If strMessage = "Y" Then
@@ -210,7 +210,7 @@ Partial Class Casualty_CAReVisit
             objreg.PatientType = cmbPatientType.SelectedValue
             objreg.Ptc_Type = cmbPaymentType.SelectedValue
             hfPatientID.Value = objreg.PtNo
-            objreg.ptnRegFee = txtRegRenewalAmt.Value
+            objreg.ptnRegFee = CDec(FormatNumber(txtRegRenewalAmt.Value, 2))
 
             objreg.HospitalCode = hfmhcode.Value
             objreg.DO_CODE = CType(RptRegistration.Items(0).FindControl("hidDoCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
@@ -293,7 +293,8 @@ Partial Class Casualty_CAReVisit
         Dim sVisit As String = ""
         Dim objVisit As New CANewRegistrationBLL()
         Try
-            txtVisitNo.Value = objVisit.GetVisitNoForRenewal(hfmhcode.Value)
+            sVisit = objVisit.GetVisitNoForRenewal(hfmhcode.Value)
+            txtVisitNo.Value = sVisit
         Catch ex As Exception
             _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
@@ -337,6 +338,7 @@ Partial Class Casualty_CAReVisit
             '**************Patinet block case****************
         Catch ex As Exception
             _genfun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            Return False
         End Try
         Return True
     End Function

@@ -218,7 +218,7 @@ Partial Class Casualty_CAReVisit
                         amount = receptDtoReg3.Rpn_GroAmt
                         receptDtoReg3.Rpn_DisPerc = CType(FormatNumber("0", CInt(decimalCount)), Decimal)
                         receptDtoReg3.Rpn_DisAmt = CType(FormatNumber("0", CInt(decimalCount)), Decimal)
-                        totalAmt = CType(FormatNumber("0", CInt(decimalCount)), Decimal)
+                        totalAmt = totalAmt + CType(FormatNumber("0", CInt(decimalCount)), Decimal)
                         receptDtoReg3.Rpn_NetAmt = CType(FormatNumber(CType(CType(.Items(0).FindControl("hidAmount"), HtmlInputHidden).Value, Decimal) + CType(IIf(CType(.Items(0).FindControl("hidDisAmt"), HtmlInputHidden).Value = "", "0", CType(.Items(0).FindControl("hidDisAmt"), HtmlInputHidden).Value), Decimal), 2), Decimal)
                         receptDtoReg3.Rpn_Refund = CType(FormatNumber("0", CInt(decimalCount)), Decimal)
                         receptDtoReg3.Rpc_Cancel = "N"
@@ -335,7 +335,7 @@ Partial Class Casualty_CAReVisit
                             receptGridDto2.tokenno = CType(.Items(i).FindControl("hidToken"), HtmlInputHidden).Value
                             _CANewRegVisitDto.DoctorCode = CType(.Items(0).FindControl("hidDoCode"), HtmlInputHidden).Value
                             _CANewRegReceiptDto.Do_Code = CType(.Items(0).FindControl("hidDoCode"), HtmlInputHidden).Value
-                            If hfBLCode.Value = "Y" Then
+                            If hidNewIns.Value = "Y" Then
                                 receptGridDto2.Pd_Code = adv_pd_code
                             Else
                                 If hfadvpdcode.Value = "" Then

@@ -12,7 +12,7 @@ Partial Public Class casualty_carevisit_aspx
     Private Sub __Render__control7(ByVal __w As HtmlTextWriter, ByVal parameterContainer As Control)
         Me.WriteUTF8ResourceString(__w, 79545, 507, True)
         parameterContainer.Controls(0).RenderControl(__w)
-        __w.Write(vbCrLf & "                                </td>" & vbCrLf & "                                <td style=""white-space: nowrap"" style=""white-space: nowrap;width:10%"">" & vbCrLf & "                                    ")
+        __w.Write(vbCrLf & "                                </td>" & vbCrLf & "                                <td style=""white-space: nowrap;width:10%"">" & vbCrLf & "                                    ")
         parameterContainer.Controls(1).RenderControl(__w)
         __w.Write(vbCrLf & "                                    ")
         parameterContainer.Controls(2).RenderControl(__w)
