@@ -1,4 +1,0 @@
-Partial Class Casualty_CAReVisit
-    Inherits System.Web.UI.Page
-
-End Class
