@@ -26,24 +26,24 @@ Partial Class Casualty_CAReVisit
         Dim doAmount As Decimal
         Dim ConsultationFeeAmt As Decimal = Nothing
         Dim docdate As Date 'Added on 10-may-2017
-        Dim DoctorName As String
+        Dim DoctorCode As String
 
         Dim isDuplicateDoctor As Boolean
         Dim rptItemCount As Integer
 
         Try
 
-            DoctorName = ""
+            DoctorCode = ""
             isDuplicateDoctor = False
             ' The last control of the repeater is its footer, where the new doctor is typed.
             ' Controls(0) of that footer holds the inputs that FindControl looks up.
             Dim item As Control = RptRegistration.Controls(RptRegistration.Controls.Count - 1).Controls(0)
-            DoctorName = CType(item.FindControl("hidFootDoCode"), HtmlInputHidden).Value
+            DoctorCode = CType(item.FindControl("hidFootDoCode"), HtmlInputHidden).Value
             'Function implemented for Doubt #142
             For rptItemCount = 0 To RptRegistration.Items.Count - 1
                 ' The footer doctor code is checked against every existing row. The loop does not
                 ' stop at the first match, so every matching row has its background cleared.
-                If (DoctorName = CType(RptRegistration.Items(rptItemCount).FindControl("hidDoCode"), HtmlInputHidden).Value) Then
+                If (DoctorCode = CType(RptRegistration.Items(rptItemCount).FindControl("hidDoCode"), HtmlInputHidden).Value) Then
                     isDuplicateDoctor = True
                     Dim rwDoctor As HtmlTableRow = CType(RptRegistration.Items(rptItemCount).FindControl("rwSeleceted"), HtmlTableRow)
                     Dim strDuplicateRwID As String
@@ -246,8 +246,8 @@ Partial Class Casualty_CAReVisit
         IsReg = 0
         Dim RenewalcountDoc As Integer = 0
         Dim rencharge_op As Decimal = 0
-        Dim EsndRegRenew As String = ""
-        Dim EsndRegAmt As Decimal = 0
+        Dim DocWiseRegRenew As String = ""
+        Dim RegRenewAmt As Decimal = 0
         Dim cur_Date As String
 
         Try
@@ -290,7 +290,7 @@ Partial Class Casualty_CAReVisit
                 End If
 
                 'Checking if the renewal fee is doctor wise
-                EsndRegRenew = dtOpFees.Rows(0)("mhc_docwiseregren").ToString
+                DocWiseRegRenew = dtOpFees.Rows(0)("mhc_docwiseregren").ToString
             End If
 
 
@@ -303,14 +303,14 @@ Partial Class Casualty_CAReVisit
 
 
             If regcharge <> 0 Then
-                EsndRegAmt = regcharge
+                RegRenewAmt = regcharge
 
             Else
-                EsndRegAmt = rencharge_op
+                RegRenewAmt = rencharge_op
             End If
 
             'Checking if the renewal fee is doctor wise
-            If EsndRegRenew = "Y" Then
+            If DocWiseRegRenew = "Y" Then
                 'if the values against the patient are not set in both Doctor and Fees Master.
                 'then alert must fire
                 If regprdtype = "" And rentype = "" Then
@@ -327,7 +327,7 @@ Partial Class Casualty_CAReVisit
                 ' The fee is charged only when no earlier fee is counted for this patient, doctor
                 ' and hospital as of today.
                 If RenewalcountDoc = 0 Then
-                    txtRegRenewalAmt.Value = FormatNumber(EsndRegAmt, Convert.ToInt32(decimalCount))
+                    txtRegRenewalAmt.Value = FormatNumber(RegRenewAmt, Convert.ToInt32(decimalCount))
 
                 Else
                     txtRegRenewalAmt.Value = FormatNumber(0, Convert.ToInt32(decimalCount))
@@ -338,7 +338,7 @@ Partial Class Casualty_CAReVisit
                     _genfun.ConvertToDate(txtDate.Value, rendate, "dd/MM/yyyy")
                     result = New CANewRegistrationBLL().GettingRenewalDate(rendate, Date.Now.Date, renperiod, rentype)
                     If result Then
-                        txtRegRenewalAmt.Value = FormatNumber(EsndRegAmt, Convert.ToInt32(decimalCount))
+                        txtRegRenewalAmt.Value = FormatNumber(RegRenewAmt, Convert.ToInt32(decimalCount))
                     Else
                         txtRegRenewalAmt.Value = FormatNumber(0, Convert.ToInt32(decimalCount))
                     End If

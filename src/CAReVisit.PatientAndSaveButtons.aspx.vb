@@ -399,12 +399,12 @@ Partial Class Casualty_CAReVisit
                         Dim renewaldate As String = ""
                         Dim renewaltype As String = ""
                         Dim renewalper As String = ""
-                        Dim resultree As DataTable = objVisit.GetPatientRegistrationDetails()
+                        Dim dtRegDetails As DataTable = objVisit.GetPatientRegistrationDetails()
 
-                        If resultree.Rows.Count > 0 Then
+                        If dtRegDetails.Rows.Count > 0 Then
 
-                            renewaltype = resultree.Rows(0)("OPC_RENTYPE").ToString()
-                            renewalper = resultree.Rows(0)("OPN_RENPRD").ToString()
+                            renewaltype = dtRegDetails.Rows(0)("OPC_RENTYPE").ToString()
+                            renewalper = dtRegDetails.Rows(0)("OPN_RENPRD").ToString()
                         End If
 
                         bconsultancy = objVisit.CheckRenewalOfPatient(PatientrenewalDate, Date.Now, renewalper, renewaltype)

@@ -18,9 +18,9 @@ Partial Class Casualty_CAReVisit
         Dim insurance As String = ""
         Dim scheme As String = ""
         Dim counter As Integer = 0
-        Dim _collection1 As New ArrayList
-        Dim _collection2 As New ArrayList
-        Dim _collection3 As New ArrayList
+        Dim _editedRows As New ArrayList
+        Dim _removedRows As New ArrayList
+        Dim _savedRows As New ArrayList
         Dim _collection4 As New ArrayList
         _settingsBll = New SettingsBLL
         _CANewRegVisitDto = New CANewRegVisitDto
@@ -316,9 +316,9 @@ Partial Class Casualty_CAReVisit
 
                         End If
 
-                        If receptGridDto.IsEdited = True Then _collection1.Add(1)
-                        If receptGridDto.IsRemoved = True Then _collection2.Add(1)
-                        If receptGridDto.IsSaved = True Then _collection3.Add(1)
+                        If receptGridDto.IsEdited = True Then _editedRows.Add(1)
+                        If receptGridDto.IsRemoved = True Then _removedRows.Add(1)
+                        If receptGridDto.IsSaved = True Then _savedRows.Add(1)
                         collection.Add(receptGridDto)
                         serialNo += 1
 
@@ -395,9 +395,9 @@ Partial Class Casualty_CAReVisit
 
                             End If
 
-                            If receptGridDto2.IsEdited = True Then _collection1.Add(1)
-                            If receptGridDto2.IsRemoved = True Then _collection2.Add(1)
-                            If receptGridDto2.IsSaved = True Then _collection3.Add(1)
+                            If receptGridDto2.IsEdited = True Then _editedRows.Add(1)
+                            If receptGridDto2.IsRemoved = True Then _removedRows.Add(1)
+                            If receptGridDto2.IsSaved = True Then _savedRows.Add(1)
                             collection.Add(receptGridDto2)
                             serialNo += 1
                         End If
@@ -468,9 +468,9 @@ Partial Class Casualty_CAReVisit
 
                             End If
 
-                            If receptGridDto3.IsEdited = True Then _collection1.Add(1)
-                            If receptGridDto3.IsRemoved = True Then _collection2.Add(1)
-                            If receptGridDto3.IsSaved = True Then _collection3.Add(1)
+                            If receptGridDto3.IsEdited = True Then _editedRows.Add(1)
+                            If receptGridDto3.IsRemoved = True Then _removedRows.Add(1)
+                            If receptGridDto3.IsSaved = True Then _savedRows.Add(1)
                             collection.Add(receptGridDto3)
                             serialNo += 1
                         End If
@@ -562,9 +562,9 @@ Partial Class Casualty_CAReVisit
 
                         End If
 
-                        If receptGridDto6.IsEdited = True Then _collection1.Add(1)
-                        If receptGridDto6.IsRemoved = True Then _collection2.Add(1)
-                        If receptGridDto6.IsSaved = True Then _collection3.Add(1)
+                        If receptGridDto6.IsEdited = True Then _editedRows.Add(1)
+                        If receptGridDto6.IsRemoved = True Then _removedRows.Add(1)
+                        If receptGridDto6.IsSaved = True Then _savedRows.Add(1)
                         collection2.Add(receptGridDto6)
                         serialNo += 1
                     Next
@@ -587,17 +587,17 @@ Partial Class Casualty_CAReVisit
                 _CANewRegReceiptDto.Rpn_Card = CType(FormatNumber("0", CInt(decimalCount)), Decimal)
                 _CANewRegReceiptDto.Rpn_CollectedCash = CType(FormatNumber(CDec(lblTotPayable.InnerText), CInt(decimalCount)), Decimal)
                 _CANewRegReceiptDto.Rpn_BalanceCashReturn = CType(FormatNumber("0", CInt(decimalCount)), Decimal)
-                If _collection1.Count > 0 Then
+                If _editedRows.Count > 0 Then
                     _CANewRegReceiptDto.IsEdited = True
                 Else
                     _CANewRegReceiptDto.IsEdited = False
                 End If
-                If _collection2.Count > 0 Then
+                If _removedRows.Count > 0 Then
                     _CANewRegReceiptDto.IsRemoved = True
                 Else
                     _CANewRegReceiptDto.IsRemoved = False
                 End If
-                If _collection3.Count > 0 Then
+                If _savedRows.Count > 0 Then
                     _CANewRegReceiptDto.IsSaved = True
                 End If
             End If

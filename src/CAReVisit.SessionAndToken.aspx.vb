@@ -153,7 +153,7 @@ Public Partial Class Casualty_CAReVisit
 
             dtDocSession = New DataTable
             DocSessionValue = New DataTable
-            Dim AppointmentBLLD As New CANewRegistrationBLL()
+            Dim ObjNewRegBLL As New CANewRegistrationBLL()
 
             ' This is the last control in the repeater, the entry row whose doctor, session and
             ' token inputs are read and reset.
@@ -176,7 +176,7 @@ Public Partial Class Casualty_CAReVisit
             ' The session availability check is skipped in time mode ("T"). Only "N" from
             ' GetDoctorSessionDetails lets the visit continue.
             If Apptokenentry <> "T" Then
-                dtDocSession = AppointmentBLLD.GetDoctorSessionDetails(hfDoCode.Value, hfSessionCode.Value, RegDate, hfmhcode.Value)
+                dtDocSession = ObjNewRegBLL.GetDoctorSessionDetails(hfDoCode.Value, hfSessionCode.Value, RegDate, hfmhcode.Value)
                 ' An empty session table throws here, and the catch only logs it.
                 If dtDocSession.Rows(0).Item("DocSessionValue").ToString <> "N" Then
 
@@ -205,7 +205,7 @@ Public Partial Class Casualty_CAReVisit
         Dim ObjDoct As New DoctorBLL()
         Dim dtToken, dtTokenBlock, dt As New DataTable
         Dim objAppSettings As New AppSettings()
-        Dim ObjanySet As New CANewRegistrationBLL
+        Dim ObjNewRegBLL As New CANewRegistrationBLL
         Try
             token = "0"
             Dim ctrl = RptRegistration.Controls(RptRegistration.Controls.Count - 1).Controls(0)
@@ -227,13 +227,13 @@ Public Partial Class Casualty_CAReVisit
                 End While
                 'CHECKING THIS TOKEN IS ALREADY ALLOCATED
 
-                dtToken = ObjanySet.CheckTokenDuplicate(docdate, docode, sessioncode, token, txtPatientID.Value, mhcode)
+                dtToken = ObjNewRegBLL.CheckTokenDuplicate(docdate, docode, sessioncode, token, txtPatientID.Value, mhcode)
 
                 ' Then it walks forward past numbers already allocated, so if 7 is taken, the
                 ' token becomes 8.
                 While dtToken.Rows(0).Item("TokenStatus").ToString = "Y"
                     token = token + 1
-                    dtToken = ObjanySet.CheckTokenDuplicate(docdate, docode, sessioncode, token, txtPatientID.Value, mhcode)
+                    dtToken = ObjNewRegBLL.CheckTokenDuplicate(docdate, docode, sessioncode, token, txtPatientID.Value, mhcode)
                 End While
 
             End If
