@@ -18,10 +18,8 @@ Partial Class Casualty_CAReVisit
 
 #Region "Page Buttons"
     Protected Sub btDoctor_ServerClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btDoctor.ServerClick
-        Dim objDoctorBLL As New DoctorBLL
         Dim rgnBLL As New CANewRegistrationBLL
         Dim dtConsultationFee As New DataTable
-        Dim objAppSettings As New AppSettings
         Dim dtOPFees As DataTable
         Dim doAmount As Decimal
         Dim ConsultationFeeAmt As Decimal = Nothing
@@ -46,8 +44,6 @@ Partial Class Casualty_CAReVisit
                 If (DoctorCode = CType(RptRegistration.Items(rptItemCount).FindControl("hidDoCode"), HtmlInputHidden).Value) Then
                     isDuplicateDoctor = True
                     Dim rwDoctor As HtmlTableRow = CType(RptRegistration.Items(rptItemCount).FindControl("rwSeleceted"), HtmlTableRow)
-                    Dim strDuplicateRwID As String
-                    strDuplicateRwID = rwDoctor.ID
                     rwDoctor.Style(HtmlTextWriterStyle.BackgroundColor) = ""
                 End If
             Next rptItemCount
@@ -55,14 +51,14 @@ Partial Class Casualty_CAReVisit
             ' The method exits before any fee is looked up, so the footer fee boxes keep their
             ' earlier values.
             If (isDuplicateDoctor) Then
-                With CType(RptRegistration.Controls(RptRegistration.Controls.Count - 1).Controls(0), Control)
+                With RptRegistration.Controls(RptRegistration.Controls.Count - 1).Controls(0)
                     CType(.FindControl("txtDoctor"), HtmlInputText).Value = ""
                     CType(.FindControl("hdfFootDoctor"), HtmlInputHidden).Value = ""
                     CType(.FindControl("hidFootDoCode"), HtmlInputHidden).Value = ""
                 End With
                 _genfun.RunScript(Me, "CntrlDisable();", True)
                 _genfun.RunScript(Me, "ShowError('Warning','Duplicate Doctor');", True)
-                CType(RptRegistration.Controls(RptRegistration.Controls.Count - 1).Controls(0), Control).FindControl("txtDoctor").Focus()
+                RptRegistration.Controls(RptRegistration.Controls.Count - 1).Controls(0).FindControl("txtDoctor").Focus()
                 Exit Sub
             End If
 
@@ -159,7 +155,6 @@ Partial Class Casualty_CAReVisit
         Dim IsRegistration As Boolean
         Dim IsRenewal As Boolean
         Dim i As Integer
-        Dim consultCount As Integer = 0
 
         Dim dtOpFees As New DataTable
         Dim dtPatFees As New DataTable

@@ -131,8 +131,6 @@ Partial Class Casualty_CAReVisit
                         dt.Clear()
                         For i As Integer = 0 To RptRegistration.Items.Count - 1
 
-                            Dim fDocode As String = DirectCast(.Items(i).FindControl("hidDoCode"), HtmlInputHidden).Value
-                            Dim DbSession As String = DirectCast(.Items(i).FindControl("hidSessionCode"), HtmlInputHidden).Value
                             ' A row is kept if it differs from the footer in doctor or session, or
                             ' if it is the row being edited ("1"). Any other row has the same
                             ' doctor and session, so the add is aborted and nothing is rebound.
@@ -190,7 +188,6 @@ Partial Class Casualty_CAReVisit
                         ' footer values then overwrite it in place, and it is marked as edited.
                         If dt.Select("ItemSlno='" & DirectCast(.FindControl("hidFootItemSlno"), HtmlInputHidden).Value & "'").Count <> 0 Then
 
-                            Dim sDoctorName As String = ""
 
 
 
@@ -300,7 +297,6 @@ Partial Class Casualty_CAReVisit
                                     End If
 
                                     DirectCast(.FindControl("txtAmount"), HtmlInputText).Value = FormatNumber(DirectCast(RptRegistration.Items(ItemINdex).FindControl("hidAmount"), HtmlInputHidden).Value, Convert.ToInt32(decimalCount))
-                                    Dim dish As String = DirectCast(RptRegistration.Items(ItemINdex).FindControl("hidDisPerc"), HtmlInputHidden).Value
                                     If String.IsNullOrEmpty(DirectCast(RptRegistration.Items(ItemINdex).FindControl("hidDisPerc"), HtmlInputHidden).Value) Then
                                         ' The discount values go only into footer hidden fields.
                                         ' Unlike the fees, nothing is written back to the grid
@@ -345,13 +341,9 @@ Partial Class Casualty_CAReVisit
                     gfunction.RunScript(Me, "BlockEditing();", True)
 
                 Case "DeleteRow"
-                    Dim Savd As String
-                    Dim ItemCode As String
                     With RptRegistration
                         dt.Clear()
                         For ItemINdex As Integer = 0 To RptRegistration.Items.Count - 1
-                            ItemCode = DirectCast(.Items(ItemINdex).FindControl("hidItemSlno"), HtmlInputHidden).Value
-                            Savd = DirectCast(.Items(ItemINdex).FindControl("hidSavd"), HtmlInputHidden).Value
                             ' Every row is kept except the clicked one. The clicked row is also
                             ' kept if it is already saved ("1"), so a saved row is never dropped
                             ' from the grid here.
@@ -387,8 +379,6 @@ Partial Class Casualty_CAReVisit
 
                                 dr("Edited") = DirectCast(.Items(ItemINdex).FindControl("hidEditd"), HtmlInputHidden).Value
 
-                                Dim DRVoucherSlno As String = DirectCast(.Items(ItemINdex).FindControl("hidItemSlno"), HtmlInputHidden).Value
-                                Dim DRsaveStatus As String = DirectCast(.Items(ItemINdex).FindControl("hidSavd"), HtmlInputHidden).Value
 
                                 ' A saved row that is deleted stays in the grid with Removed = 1.
                                 ' An unsaved row is simply left out of dt.

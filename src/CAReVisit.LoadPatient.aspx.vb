@@ -25,7 +25,6 @@ Partial Class Casualty_CAReVisit
         Dim objPatientBLL As New PatientBLL
         Dim hospitalSettingsDto As New HospitalSettingsDto
         Dim objSettingBLL As New SettingsBLL
-        Dim objinsurance As New InsuranceBLL
         Dim _rtnDt As New DataTable
         Dim objRegistration As New RegistrationBLL
         Dim patientData As New PatientDto
@@ -170,52 +169,23 @@ Partial Class Casualty_CAReVisit
         Try
 
             Dim dt As New DataTable
-            Dim _d_table As New DataTable
-            Dim amount As String
-            Dim tdate As String
             Dim hrs As Integer
             Dim mins As Integer
             Dim s As String
             Dim colon As String
-            Dim fee As String
             Dim _genfun = New GenFunction
             Dim objCANewRegistrationBLL As New CANewRegistrationBLL
             Dim _rtn As New ReceiptDTO
             Dim _visitData As New VisitDto
-            Dim receiptslno As String
-            Dim isRenewalRequired As Boolean
-            Dim PatientrenewalDate As DateTime
-            Dim strToken As String = ""
             Dim visitslnoFromIns As String
             Dim vDocode As String
             Dim visitScDt As New DataTable
-            Dim rcptDt As New DataTable
             Dim ipdt As New DataTable
-            Dim visitBL As New VisitBLL
 
-            Dim _Ins As New DataTable
 
-            Dim _dtNew As New DataTable
 
-            Dim doctor As String
             Dim session As String
-            Dim SessionDt As String
             Dim dtTemp As New DataTable
-            Dim hdnhrs As Integer = 0
-            Dim hdnMins As Integer = 0
-            Dim FlgTokenCheck As Decimal
-            Dim listSize As Integer
-            Dim flag As Integer
-            Dim curVisitSlno As Integer
-            Dim dtprescode As String
-            Dim TotalDocFee As Decimal
-            Dim PrevDocCode As String
-            Dim slnovd As String
-            Dim drcode As String
-            Dim Refcode As String
-            Dim conRoom As String
-            Dim totalITemRows As Integer
-            Dim totalDoctorRows As Integer
 
             ' Reset drops both rows and columns, so the full column set must be re-added each
             ' time. RptRegistration binds to these names.
@@ -241,7 +211,6 @@ Partial Class Casualty_CAReVisit
             _DtProList.Columns.Add("ItemSlno")
             _DtProList.Columns.Add("Token")
 
-            Dim _dtDocProcode As New DataTable
 
             colon = ""
             session = ""
@@ -302,8 +271,6 @@ Partial Class Casualty_CAReVisit
                 visitSCDt = New DataTable
                 Dim doctorBL As New DoctorBLL
 
-                Dim DoctorAdvanceDt As New DataTable
-                Dim appset As New AppSettings
 
                 vsc_sl_no = "NULL"
                 ' When hdnedit is "S" the fee lookup receives the text "NULL" as the visit number.

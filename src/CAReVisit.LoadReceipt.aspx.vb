@@ -38,7 +38,6 @@ Partial Class Casualty_CAReVisit
             Dim genfun As New GenFunction
             Dim registerBLL As New RegistrationBLL()
             Dim reg As Boolean = False
-            Dim cagen As New GenFunction
             Dim consultationBLL As New CANewRegistrationBLL()
             Dim strbackdayseditmode As String
             Dim intBackDays As Integer
@@ -100,9 +99,6 @@ Partial Class Casualty_CAReVisit
             _DtProList.Columns.Add("SplTaxAmt")
             _DtProList.Columns.Add("VSC_CONFEE_RENEWED") 'VisitSlno for Renewed fees
             DtProList = New DataTable
-            Dim billnumber As String = ""
-            Dim strOPBillNo As String = ""
-            Dim strConcession As String = ""
             Dim dtEditingDetails As New DataTable
             dtEditingDetails = registerBLL.GetBackdayEditing()
             ' If no settings row comes back, intBackDays stays 0 and the age check below never
@@ -383,11 +379,8 @@ Partial Class Casualty_CAReVisit
             hdnedit.Value = "E"
             GetAmount()
 
-            Dim tbTo As New DataTable
 
-            Dim tbCopay As New DataTable
 
-            Dim strSql As String = ""
             Dim registrationBLL As InsuranceBLL
             registrationBLL = New InsuranceBLL()
         Catch ex As Exception

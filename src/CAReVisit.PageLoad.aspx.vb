@@ -54,7 +54,6 @@ Partial Class Casualty_CAReVisit
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim dt As DataTable = New DataTable
         Dim dtSaluataion As DataTable = New DataTable
-        Dim dtRegType As New DataTable
         Dim criteria As Cylaza.Mediware.CAS.Core.Criteria
         Dim hospitalDto As Cylaza.Mediware.CAS.Core.HospitalDto
         Dim hospitalBll As Cylaza.Mediware.CAS.Domain.HospitalBLL
@@ -175,7 +174,6 @@ Partial Class Casualty_CAReVisit
 
                 '-----
 
-                Dim InsWhere As String = ""
                 Dim dtreg As DataTable = newRegBll.GetPatientRegistrationDetails()
                 If dtreg.Rows.Count > 0 Then
                     reg_pd_code = dtreg.Rows(0)("REG_PD_CODE").ToString()
@@ -253,7 +251,7 @@ Partial Class Casualty_CAReVisit
             Dim patientid As String = regbll.GeneratePatientNo(CStr(Session("CACounterCode")), Nothing)
             ' The number is left-padded with zeros to 10 characters, e.g. "1234" becomes
             ' "0000001234". Longer values are kept as they are.
-            txtPatientID.Value = patientid.ToString().PadLeft(10, "0"c)
+            txtPatientID.Value = patientid.PadLeft(10, "0"c)
             _genfun.RunScript(Me, "SetDateFormat();", False)
 
         Catch ex As Exception

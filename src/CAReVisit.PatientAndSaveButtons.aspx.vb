@@ -17,7 +17,6 @@ Partial Class Casualty_CAReVisit
     Protected Sub btnRegistration_ServerClick(sender As Object, e As EventArgs) Handles btnRegistration.ServerClick
         Dim objGen As New GenFunction
         Dim objVisit As CANewRegistrationBLL
-        Dim dtcurrentDate As Date = New System.DateTime
         Dim visitvalue As Integer = 0
         objVisit = New CANewRegistrationBLL()
         _genfun.ConvertToDate(txtRegDate.Value, billDate, "dd/MM/yyyy")
@@ -104,14 +103,10 @@ Partial Class Casualty_CAReVisit
 #End Region
 
     Private Function GetPatientDto() As Cylaza.Mediware.CAS.Core.CANewRegPatientDto
-        Dim objPtbll As New Cylaza.Mediware.CAS.Domain.PatientBLL()
         Dim ptDate As System.DateTime
         Dim objreg As New CANewRegPatientDto
         Dim objVisit As New CANewRegistrationBLL()
         Dim objGen As New GenFunction
-        Dim dtAddress As New DataTable
-        Dim dtImgArt As New DataTable
-        Dim dtAdvArt As New DataTable
 
         Try
             If txtFirstName.Value.Trim() = "" Then
@@ -312,7 +307,6 @@ Partial Class Casualty_CAReVisit
                 txtPatientID.Disabled = False
                 Return False
             End If
-            Dim flage As Boolean = False
             Dim sPtNo As String = ""
             sPtNo = _RegBLL.CheckDeathOfPatient(txtPatientID.Value, 0)
             If sPtNo <> "0" Then
@@ -346,7 +340,6 @@ Partial Class Casualty_CAReVisit
 
     Protected Sub btPatientSearch_ServerClick(sender As Object, e As EventArgs) Handles btPatientSearch.ServerClick
         Dim objPatient As New Cylaza.Mediware.CAS.Domain.PatientBLL()
-        Dim sPtapp As New DataTable
         Dim strVisitcount As String = ""
         Dim objVisit As New CANewRegistrationBLL()
         Try
@@ -359,7 +352,7 @@ Partial Class Casualty_CAReVisit
 
             strVisitcount = patientRevisitDetails.Select("[VSC_FROM]='V'").Count
 
-            hdnvisitcount.Value = strVisitcount.ToString
+            hdnvisitcount.Value = strVisitcount
 
             If (txtPatientID.Value <> "") Then
                 If Not ValidationForRevisit() Then Exit Sub
@@ -375,14 +368,11 @@ Partial Class Casualty_CAReVisit
             End If
             LoadPatient()
             Dim dt As New DataTable
-            Dim sFeetype As String = ""
             Dim sAddregfee As String = ""
             If hfmenu.Value = "V" Then
 
                 Dim dta As New DataTable
-                Dim dtb As New DataTable
                 dta = objVisit.GetOPFeeDetails(hfmhcode.Value)
-                Dim ptrenewaldays As Decimal = 0
                 If dta.Rows.Count > 0 Then
                     _genfun.ConvertToDate(txtRegDate.Value, billDate, "dd/MM/yyyy")
 
@@ -396,7 +386,6 @@ Partial Class Casualty_CAReVisit
                         End If
 
                         Dim bconsultancy As String = ""
-                        Dim renewaldate As String = ""
                         Dim renewaltype As String = ""
                         Dim renewalper As String = ""
                         Dim dtRegDetails As DataTable = objVisit.GetPatientRegistrationDetails()
@@ -412,7 +401,6 @@ Partial Class Casualty_CAReVisit
                         If bconsultancy = "1" Then
                             dt = objVisit.CheckPatientFee(cmbPatientType.SelectedValue)
                             If dt.Rows.Count > 0 Then
-                                sFeetype = dt.Rows(0)("ptc_feetype").ToString()
                                 ptc_feetype = dt.Rows(0)("ptc_feetype").ToString()
                                 sAddregfee = dt.Rows(0)("ptc_addregfee").ToString()
                                 ptc_addregfee = dt.Rows(0)("ptc_addregfee").ToString()
@@ -455,7 +443,6 @@ Partial Class Casualty_CAReVisit
             GetRegistrationorRenewalchrg()
 
             GetAmount()
-            Dim RegMenuSelect As String = hfmenu.Value
             _genfun.RunScript(Me, "Tabsetting();", False)
             _genfun.RunScript(Me, "SetDateFormat();CntrlDisable();", False)
             Dim txtPatDoctor As HtmlControls.HtmlInputText

@@ -10,28 +10,20 @@ Partial Class Casualty_CAReVisit
 
     Private Function SaveVisit() As Boolean
         Dim _newRegBLL As New CANewRegistrationBLL
-        Dim _GenFunction As New GenFunction
         Dim _settingsBll As SettingsBLL
         Dim _CANewRegVisitDto As CANewRegVisitDto
-        Dim NextDue As New Date
-        Dim allOk As Boolean
         Dim insurance As String = ""
         Dim scheme As String = ""
-        Dim counter As Integer = 0
         Dim _editedRows As New ArrayList
         Dim _removedRows As New ArrayList
         Dim _savedRows As New ArrayList
-        Dim _collection4 As New ArrayList
         _settingsBll = New SettingsBLL
         _CANewRegVisitDto = New CANewRegVisitDto
         Dim _CANewRegReceiptDto As New CANewRegReceiptDto
         Dim chkin As String
-        Dim chkout As String
-        Dim patIcon As String
         Dim fixAppDate As Date
         Dim chequedate As Date
         Dim expirydate As Date
-        Dim revisppd As Double
 
         Try
 
@@ -255,8 +247,6 @@ Partial Class Casualty_CAReVisit
                         receptGridDto.Rpc_Cacr = cmbPaymentType.SelectedValue
                         receptGridDto.Rpc_Code = "CN"
 
-                        Dim ptDoCode As String
-                        ptDoCode = CType(.Items(i).FindControl("hidDoCode"), HtmlInputHidden).Value
                         receptGridDto.Do_Code = CType(.Items(i).FindControl("hidDoCode"), HtmlInputHidden).Value
                         receptGridDto.sessioncode = CType(.Items(i).FindControl("hidSessionCode"), HtmlInputHidden).Value
                         receptGridDto.tokenno = CType(.Items(i).FindControl("hidToken"), HtmlInputHidden).Value
@@ -371,13 +361,7 @@ Partial Class Casualty_CAReVisit
                             receptGridDto2.Rpc_Scheme = _CANewRegReceiptDto.Rpc_Scheme
                             receptGridDto2.Mh_Code = hfmhcode.Value
                             receptGridDto2.Dc_Code = ""
-                            Dim chksaved As String
-                            Dim chkremoved As String
-                            Dim chkediteds As String
 
-                            chksaved = CType(.Items(i).FindControl("hidSavd"), HtmlInputHidden).Value
-                            chkremoved = CType(.Items(i).FindControl("hidRemovd"), HtmlInputHidden).Value
-                            chkediteds = CType(.Items(i).FindControl("hidEditd"), HtmlInputHidden).Value
                             If hfmenu.Value = "R" Then
                                 receptGridDto2.IsEdited = IIf(CDbl(CType(.Items(i).FindControl("hidEditd"), HtmlInputHidden).Value) = 1, True, False)
                                 receptGridDto2.IsRemoved = IIf(CDbl(CType(.Items(i).FindControl("hidRemovd"), HtmlInputHidden).Value) = 1, True, False)
@@ -478,11 +462,8 @@ Partial Class Casualty_CAReVisit
 
                     Next
                 End With
-                Dim _rptProccedure As Repeater
-                _rptProccedure = RptRegistration
-                With _rptProccedure
+                With RptRegistration
                     amount = 0
-                    Dim totdiscountt As Decimal = 0
                     For i As Integer = 0 To RptRegistration.Items.Count - 1
                         Dim receptGridDto6 As New CANewRegReceiptDto
 
@@ -517,7 +498,6 @@ Partial Class Casualty_CAReVisit
                         End If
 
                         receptGridDto6.Rpn_GroAmt = CType(txtRegRenewalAmt.Value, Decimal)
-                        totdiscountt = CType(CType(.Items(i).FindControl("hidAmount"), HtmlInputHidden).Value, Decimal)
                         amount = amount + CType(CType(.Items(i).FindControl("hidAmount"), HtmlInputHidden).Value, Decimal)
                         receptGridDto6.Rpn_DisPerc = CType(IIf(CType(.Items(i).FindControl("hidDisPerc"), HtmlInputHidden).Value = "", "0", CType(.Items(i).FindControl("hidDisPerc"), HtmlInputHidden).Value), Decimal)
                         receptGridDto6.Rpn_DisAmt = CType(IIf(CType(.Items(i).FindControl("hidDisAmt"), HtmlInputHidden).Value = "", "0", CType(.Items(i).FindControl("hidDisAmt"), HtmlInputHidden).Value), Decimal)
@@ -668,7 +648,6 @@ Partial Class Casualty_CAReVisit
             _CANewRegReceiptDto.Rpc_AccNo = ""
             _CANewRegReceiptDto.Sa_Code = cmbtitle.SelectedValue
             _CANewRegReceiptDto.Ins_SlNo = ""
-            _CANewRegReceiptDto.Rpc_Scheme = _CANewRegReceiptDto.Rpc_Scheme
             _CANewRegReceiptDto.Rpc_EmpCode = ""
             _CANewRegReceiptDto.Rpc_CardNo = ""
             _CANewRegReceiptDto.Rpc_CardName = ""
@@ -711,17 +690,17 @@ Partial Class Casualty_CAReVisit
                     _CANewRegReceiptDto.Rpd_ExpiryDate = expirydate
                 End If
                 If Val(txtcashPOP.Value) > 0 Then
-                    _CANewRegReceiptDto.Rpn_Cash = CDec((Val(txtcashsettle.Value.ToString.Replace(",", ""))) - Val(txtreturnamt.Value))
+                    _CANewRegReceiptDto.Rpn_Cash = CDec((Val(txtcashsettle.Value.Replace(",", ""))) - Val(txtreturnamt.Value))
                 Else
                     _CANewRegReceiptDto.Rpn_Cash = CDec("0.00")
                 End If
                 _CANewRegReceiptDto.Rpn_Collected = CDec(FormatNumber("0", CInt(decimalCount)))
 
-                _CANewRegReceiptDto.Rpn_Card = CDec((Val(txtcreditPOP.Value.ToString.Replace(",", ""))))
-                _CANewRegReceiptDto.Rpn_Cheque = CDec((Val(txtcheqPOP.Value.ToString.Replace(",", ""))))
+                _CANewRegReceiptDto.Rpn_Card = CDec((Val(txtcreditPOP.Value.Replace(",", ""))))
+                _CANewRegReceiptDto.Rpn_Cheque = CDec((Val(txtcheqPOP.Value.Replace(",", ""))))
                 _CANewRegReceiptDto.Rpc_CcAuthCode = txtauthcodePOP.Value
                 If ddlBankpymt.SelectedValue <> "0" Then
-                    Dim strtypevalue As String = ddlBankpymt.SelectedValue.ToString()
+                    Dim strtypevalue As String = ddlBankpymt.SelectedValue
                     Dim typevaluearr() As String = strtypevalue.Split(",")
                     If typevaluearr.Length > 0 Then
                         _CANewRegReceiptDto.Rpc_Banktranstype = typevaluearr(0)
@@ -735,7 +714,7 @@ Partial Class Casualty_CAReVisit
                 End If
                 If ddlSwipe.SelectedValue <> "0" Then
                     _CANewRegReceiptDto.Sw_Code = ddlSwipe.SelectedValue
-                    Dim strtypeCBvalue As String = ddlSwipe.SelectedValue.ToString()
+                    Dim strtypeCBvalue As String = ddlSwipe.SelectedValue
                     Dim typevaluearrCB() As String = strtypeCBvalue.Split(",")
                     If typevaluearrCB.Length > 0 Then
                         If typevaluearrCB(0) <> "" Then
@@ -764,7 +743,6 @@ Partial Class Casualty_CAReVisit
                 _CANewRegReceiptDto.Rpn_Credit = CDec(FormatNumber(lblTotPayable.InnerText, CInt(decimalCount)))
             End If
             Dim rtnv As Boolean = False
-            Dim _regSuccess As Boolean = False
             _CANewRegVisitDto.vsc_Type = cmbChartFor.SelectedValue
 
 

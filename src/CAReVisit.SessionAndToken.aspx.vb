@@ -140,7 +140,6 @@ Public Partial Class Casualty_CAReVisit
             Dim ObjDOCBLL As New DoctorBLL()
             Dim dtDocSession As DataTable
             Dim DocSessionValue As DataTable
-            Dim BBol As Boolean
             Dim DocDate As Date
             Dim RegDate As Date
             _genfun.ConvertToDate(hfDocDate.Value, DocDate, "dd/MM/yyyy")
@@ -149,7 +148,7 @@ Public Partial Class Casualty_CAReVisit
             ' separator, but parsing with the invariant culture expects a literal "/". Where the
             ' two differ, the parse fails, RegDate is reset to DateTime.MinValue, and the leave,
             ' session and token lookups all run against that date.
-            BBol = Date.TryParseExact(DocDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InstalledUICulture), "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.AdjustToUniversal, RegDate)
+            Date.TryParseExact(DocDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InstalledUICulture), "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.AdjustToUniversal, RegDate)
 
             dtDocSession = New DataTable
             DocSessionValue = New DataTable
@@ -202,9 +201,7 @@ Public Partial Class Casualty_CAReVisit
 
 
         Dim ObjVis As New VisitBLL()
-        Dim ObjDoct As New DoctorBLL()
         Dim dtToken, dtTokenBlock, dt As New DataTable
-        Dim objAppSettings As New AppSettings()
         Dim ObjNewRegBLL As New CANewRegistrationBLL
         Try
             token = "0"

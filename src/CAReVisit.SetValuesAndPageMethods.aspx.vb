@@ -17,13 +17,8 @@ Partial Class Casualty_CAReVisit
         Try
             Dim dtReciept As New DataTable
 
-            Dim dtChargeTotals As New DataTable
             Dim dtVisitDetails As New DataTable
-            Dim i As Integer = 0
-            Dim j As Integer = 0
-            Dim genfun As New GenFunction
             Dim _bll As New RegistrationBLL
-            Dim dtCharges As New DataTable
             Dim dtVisitDoctor As New DataTable
 
             Dim VscSlNoUniq As String = ""
@@ -228,9 +223,7 @@ Partial Class Casualty_CAReVisit
     Public Shared Function GetCollectionDetail(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
         Dim _rgstbll As New RegistrationBLL
         Dim RetunVal As New Dictionary(Of String, String)
-        Dim dtData As New DataTable
         Dim Gn As New GenFunction
-        Dim IsError As Boolean = False
         Try
             Dim dtCollectionDetail As New DataTable
             dtCollectionDetail = _rgstbll.OPReceiptDetail(paramData("Rpc_Slno"), paramData("Pt_No"), paramData("Vsc_Slno"))

@@ -42,7 +42,6 @@ Partial Class Casualty_CAReVisit
         If dtTriage.Rows.Count > 0 Then
             divtriage.Visible = False
             divtriagemaster.Visible = True
-            Dim tbltriage As New System.Web.UI.HtmlControls.HtmlTable()
 
             ' Each recognised code (I, O, W, D, E) becomes a radio button plus a coloured label.
             ' Rows with any other code produce no markup.
