@@ -234,10 +234,9 @@ Public Partial Class Casualty_CAReVisit
                 End While
 
             End If
-            Dim objRegbol As New CANewRegistrationBLL()
             Dim dtt As DataTable
 
-            dtt = objRegbol.GetPatientRegistrationDetails()
+            dtt = ObjNewRegBLL.GetPatientRegistrationDetails()
             ' The payment-type codes are copied only when a row exists. Otherwise the hidden
             ' fields keep their posted values.
             If dtt.Rows.Count > 0 Then
@@ -248,7 +247,7 @@ Public Partial Class Casualty_CAReVisit
                 hfmlcpdcode.Value = dtt.Rows(0).Item("MLC_PD_CODE").ToString
                 hfsplpdcode.Value = dtt.Rows(0).Item("SPL_PD_CODE").ToString
             End If
-            Dim Apptokenentry As String = objRegbol.CheckTokenorTime()
+            Dim Apptokenentry As String = ObjNewRegBLL.CheckTokenorTime()
             ' Visits coming from an appointment keep the time and token posted in hdntime and
             ' hdntoken. The token generated above is returned but not shown for them.
             If (Request("bkslno") <> "" And Request("From") = "Appointment") Or Request("From") = "Appm" Then
